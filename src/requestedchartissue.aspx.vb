@@ -75,6 +75,8 @@ Partial Class MRD_RequestedChartIssue
                     If StrMenuCancel = False Then
                         RunScript("HideSelectAll();", True)
                     End If
+                Else
+                    hdnrights.Value = "1"
                 End If
                 _chartRequestDt.Columns.Add("CType")
                 _chartRequestDt.Columns.Add("Usc_Name")

@@ -14,6 +14,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class mrd_requestedchartissue_aspx
         Inherits Global.MRD_RequestedChartIssue
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
@@ -403,7 +404,7 @@ Namespace ASP
             ctrl.CssClass = "NewButton"
             ctrl.AccessKey = "R"
             ctrl.Text = "Search[Alt+R]"
-            CType(ctrl, IAttributeAccessor).SetAttribute("Style", "margin-left: 2px; width: 92px; margin-bottom: 2px; float: right; margin-top: 1px; margin-left: 8px;")
+            CType(ctrl, IAttributeAccessor).SetAttribute("Style", "width: 92px; margin-bottom: 2px; float: right; margin-top: 1px; margin-left: 8px;")
             ' UseSubmitBehavior False renders a plain button that posts back through script.
             ' Search is therefore never the form's default submit button.
             ctrl.UseSubmitBehavior = False
