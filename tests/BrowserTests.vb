@@ -106,6 +106,8 @@ Public Class BrowserTests
         Assert.True(Await takenBy.IsDisabledAsync())
         Await Row("PT00000004").Locator("input.Chartout").CheckAsync()
         Assert.True(Await takenBy.IsEnabledAsync())
+        Await Click("#DoctorContentPlaceHolder_btSave")
+        Assert.Equal("Taken by should be mandatory", Await page.InnerTextAsync("#lblAlertText"))
         Await takenBy.FillAsync("Nurse Mary")
         Await Click("#DoctorContentPlaceHolder_btSave")
         Assert.Equal({"PT00000002"}, Await PatientIds())
