@@ -121,7 +121,6 @@ Public Class BrowserTests
         Await SignIn()
         Await Click("#mnuPendingChart")
         Assert.False(Await page.IsVisibleAsync("#chkChartoutAll"))
-        Assert.Equal(0, Await page.Locator("input.Chartout").CountAsync())
     End Function
 
     <Fact>

@@ -1,6 +1,5 @@
 Imports System.Globalization
 Imports Cylaza.Mediware.CAS.Core
-Imports Mono.Data.Sqlite
 
 Namespace Cylaza.Mediware.CAS.Domain
     ''' <summary>
@@ -26,7 +25,7 @@ Namespace Cylaza.Mediware.CAS.Domain
             "AND (@from IS NULL OR date(m.VISITDATE) BETWEEN @from AND @to)) > 1 THEN 'Y' ELSE 'N' END AS MultipleVisit"
 
         Public Function GetPendingRequestChart(ByVal fromDate As String, ByVal toDate As String, ByVal ptno As String, ByVal lastEMR As Integer) As DataTable
-            Return List("SELECT r.REQDATE AS REQDATE, r.SLNO AS SLNO, r.DOCODE AS DOCODE, '' AS CSCODE, '' AS VSC_MRDREMARKS, r.PTNO AS PTNO, " &
+            Return FilteredList("SELECT r.REQDATE AS REQDATE, r.SLNO AS SLNO, r.DOCODE AS DOCODE, '' AS CSCODE, '' AS VSC_MRDREMARKS, r.PTNO AS PTNO, " &
                         "'PENDING' AS MenuType, NULL AS CMC_CHECKINSLNO, r.OUTLET AS OUTLET, r.REQBY AS REQBY, d.DPC_DESC AS Dpc_Desc, '' AS SESION, " &
                         "'N' AS OPC_TOKEN_CHK, '' AS TOKEN, '' AS TSLNO, NULL AS BK_SLNO, 'N' AS REFDOCODE, r.EMERGENCY AS EMERGENCY, 'N' AS BARCODE, " &
                         "'N' AS VISITCANCEL, r.REQREMARKS AS REQREMARKS, NULL AS TAKENBY, r.CHARTPRINT AS CHARTPRINT, " & PatientColumns & ", " & MultipleVisitColumn &
@@ -38,7 +37,7 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         ''' <summary>status "P": not printed, "Y": printed, "": all.</summary>
         Public Function GetConsultationRequestChartbypat(ByVal fromDate As String, ByVal toDate As String, ByVal ptno As String, ByVal status As String, ByVal lastEMR As Integer) As DataTable
-            Return List("SELECT v.VISITDATE AS REQDATE, v.SLNO AS SLNO, v.DOCODE AS DOCODE, '' AS CSCODE, v.MRDREMARKS AS VSC_MRDREMARKS, v.PTNO AS PTNO, " &
+            Return FilteredList("SELECT v.VISITDATE AS REQDATE, v.SLNO AS SLNO, v.DOCODE AS DOCODE, '' AS CSCODE, v.MRDREMARKS AS VSC_MRDREMARKS, v.PTNO AS PTNO, " &
                         "'CONSULT' AS MenuType, v.CHECKINSLNO AS CMC_CHECKINSLNO, '' AS OUTLET, d.DONAME AS REQBY, d.DPC_DESC AS Dpc_Desc, v.SESION AS SESION, " &
                         "v.TOKEN_CHK AS OPC_TOKEN_CHK, v.TOKEN AS TOKEN, v.TSLNO AS TSLNO, v.BK_SLNO AS BK_SLNO, v.REFDOCODE AS REFDOCODE, v.EMERGENCY AS EMERGENCY, " &
                         "v.BARCODE AS BARCODE, v.VISITCANCEL AS VISITCANCEL, '' AS REQREMARKS, NULL AS TAKENBY, v.CHARTPRINT AS CHARTPRINT, " &
@@ -51,7 +50,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         End Function
 
         Public Function GetAppointmentChartRequest(ByVal fromDate As String, ByVal toDate As String, ByVal ptno As String, ByVal lastEMR As Integer) As DataTable
-            Return List("SELECT a.PTDDATE AS REQDATE, a.DONTOKEN AS SLNO, a.DOCODE AS DOCODE, a.CSCODE AS CSCODE, '' AS VSC_MRDREMARKS, a.PTNO AS PTNO, " &
+            Return FilteredList("SELECT a.PTDDATE AS REQDATE, a.DONTOKEN AS SLNO, a.DOCODE AS DOCODE, a.CSCODE AS CSCODE, '' AS VSC_MRDREMARKS, a.PTNO AS PTNO, " &
                         "'APP' AS MenuType, NULL AS CMC_CHECKINSLNO, '' AS OUTLET, a.BOOKEDBY AS REQBY, d.DPC_DESC AS Dpc_Desc, a.SESION AS SESION, " &
                         "'Y' AS OPC_TOKEN_CHK, a.DONTOKEN AS TOKEN, a.DONTOKEN AS TSLNO, a.BK_SLNO AS BK_SLNO, 'N' AS REFDOCODE, a.EMERGENCY AS EMERGENCY, " &
                         "'N' AS BARCODE, 'N' AS VISITCANCEL, '' AS REQREMARKS, NULL AS TAKENBY, a.CHARTPRINT AS CHARTPRINT, " & PatientColumns & ", " & MultipleVisitColumn &
@@ -64,7 +63,7 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         ''' <summary>type "A": all, "O": OP, "I": IP.</summary>
         Public Function ChartoutList(ByVal fromDate As String, ByVal toDate As String, ByVal ptno As String, ByVal type As String) As DataTable
-            Return List("SELECT o.OUTDATE AS REQDATE, o.SLNO AS SLNO, IFNULL(o.DOCODE, '') AS DOCODE, o.CSCODE AS CSCODE, o.REMARKS AS VSC_MRDREMARKS, " &
+            Return FilteredList("SELECT o.OUTDATE AS REQDATE, o.SLNO AS SLNO, IFNULL(o.DOCODE, '') AS DOCODE, o.CSCODE AS CSCODE, o.REMARKS AS VSC_MRDREMARKS, " &
                         "o.PTNO AS PTNO, 'CHARTOUT' AS MenuType, v.CHECKINSLNO AS CMC_CHECKINSLNO, IFNULL(r.OUTLET, '') AS OUTLET, " &
                         "COALESCE(r.REQBY, a.BOOKEDBY, d.DONAME) AS REQBY, d.DPC_DESC AS Dpc_Desc, COALESCE(v.SESION, a.SESION, '') AS SESION, " &
                         "IFNULL(v.TOKEN_CHK, 'Y') AS OPC_TOKEN_CHK, COALESCE(v.TOKEN, a.DONTOKEN, '') AS TOKEN, COALESCE(v.TSLNO, a.DONTOKEN, '') AS TSLNO, " &
@@ -83,72 +82,48 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         ''' <summary>The patients (column Pt_no) with more than one consultation in the date range.</summary>
         Public Function GetMultipleVisit(ByVal fromDate As String, ByVal toDate As String, ByVal ptno As String) As DataTable
-            Return List("SELECT PTNO AS Pt_no FROM CONSULTATION WHERE (@ptno = '' OR PTNO = @ptno)" &
+            Return FilteredList("SELECT PTNO AS Pt_no FROM CONSULTATION WHERE (@ptno = '' OR PTNO = @ptno)" &
                         " AND (@from IS NULL OR date(VISITDATE) BETWEEN @from AND @to) GROUP BY PTNO HAVING COUNT(*) > 1",
                         fromDate, toDate, ptno, 0)
         End Function
 
         Public Function SavePendingChartout(ByVal charts As List(Of MRDRequestChartDto)) As Boolean
-            Return InTransaction(Sub(connection, now)
-                                     For Each chart In charts
-                                         MRDDatabase.Execute(connection, "INSERT INTO CHART_OUT (SOURCE, REF_SLNO, DOCODE, PTNO, CTYPE, TAKENBY, REMARKS, OUTDATE)" &
-                                             " SELECT 'PENDING', r.SLNO, r.DOCODE, r.PTNO, r.VISITTYPE, @taken, @remarks, @now FROM CHART_REQUEST r WHERE r.SLNO = @slno" &
-                                             " AND NOT EXISTS (SELECT 1 FROM CHART_OUT o WHERE o.SOURCE = 'PENDING' AND o.REF_SLNO = r.SLNO)",
-                                             "@taken", chart.RRC_TAKEN, "@remarks", chart.Remarks, "@now", now, "@slno", chart.RR_SLNO)
-                                     Next
-                                 End Sub)
+            Return ExecuteEach(charts, "INSERT INTO CHART_OUT (SOURCE, REF_SLNO, DOCODE, PTNO, CTYPE, TAKENBY, REMARKS, OUTDATE)" &
+                               " SELECT 'PENDING', r.SLNO, r.DOCODE, r.PTNO, r.VISITTYPE, @taken, @remarks, @now FROM CHART_REQUEST r WHERE r.SLNO = @slno" &
+                               " AND NOT EXISTS (SELECT 1 FROM CHART_OUT o WHERE o.SOURCE = 'PENDING' AND o.REF_SLNO = r.SLNO)",
+                               Function(chart, now) {"@taken", chart.RRC_TAKEN, "@remarks", chart.Remarks, "@now", now, "@slno", chart.RR_SLNO})
         End Function
 
         Public Function SaveConsultChartout(ByVal charts As List(Of MRDVisitChartDto)) As Boolean
-            Return InTransaction(Sub(connection, now)
-                                     For Each chart In charts.Where(Function(c) c.Checked)
-                                         MRDDatabase.Execute(connection, "INSERT INTO CHART_OUT (SOURCE, REF_SLNO, DOCODE, PTNO, CTYPE, TAKENBY, REMARKS, OUTDATE)" &
-                                             " SELECT 'CONSULT', v.SLNO, v.DOCODE, v.PTNO, 'OP', @taken, @remarks, @now FROM CONSULTATION v WHERE v.SLNO = @slno AND v.DOCODE = @docode" &
-                                             " AND NOT EXISTS (SELECT 1 FROM CHART_OUT o WHERE o.SOURCE = 'CONSULT' AND o.REF_SLNO = v.SLNO AND o.DOCODE = v.DOCODE)",
-                                             "@taken", chart.RRC_TAKEN, "@remarks", chart.Remarks, "@now", now, "@slno", chart.RR_SLNO, "@docode", chart.DoCode)
-                                     Next
-                                 End Sub)
+            Return ExecuteEach(charts.Where(Function(c) c.Checked), "INSERT INTO CHART_OUT (SOURCE, REF_SLNO, DOCODE, PTNO, CTYPE, TAKENBY, REMARKS, OUTDATE)" &
+                               " SELECT 'CONSULT', v.SLNO, v.DOCODE, v.PTNO, 'OP', @taken, @remarks, @now FROM CONSULTATION v WHERE v.SLNO = @slno AND v.DOCODE = @docode" &
+                               " AND NOT EXISTS (SELECT 1 FROM CHART_OUT o WHERE o.SOURCE = 'CONSULT' AND o.REF_SLNO = v.SLNO AND o.DOCODE = v.DOCODE)",
+                               Function(chart, now) {"@taken", chart.RRC_TAKEN, "@remarks", chart.Remarks, "@now", now, "@slno", chart.RR_SLNO, "@docode", chart.DoCode})
         End Function
 
         Public Function SaveAppointmentChartout(ByVal charts As List(Of MRDAdvancdeBookChartDto)) As Boolean
-            Return InTransaction(Sub(connection, now)
-                                     For Each chart In charts
-                                         MRDDatabase.Execute(connection, "INSERT INTO CHART_OUT (SOURCE, REF_SLNO, DOCODE, CSCODE, PTDDATE, PTNO, CTYPE, TAKENBY, REMARKS, OUTDATE)" &
-                                             " SELECT 'APP', a.DONTOKEN, a.DOCODE, a.CSCODE, a.PTDDATE, a.PTNO, 'OP', @taken, @remarks, @now FROM APPOINTMENT a" &
-                                             " WHERE a.CSCODE = @cscode AND a.DOCODE = @docode AND a.DONTOKEN = @token AND a.PTDDATE = @date" &
-                                             " AND NOT EXISTS (SELECT 1 FROM CHART_OUT o WHERE o.SOURCE = 'APP' AND o.CSCODE = a.CSCODE AND o.DOCODE = a.DOCODE" &
-                                             " AND o.REF_SLNO = a.DONTOKEN AND o.PTDDATE = a.PTDDATE)",
-                                             "@taken", chart.TakenBy, "@remarks", chart.Remarks, "@now", now, "@cscode", chart.CSCode, "@docode", chart.DoCode,
-                                             "@token", chart.DonToken, "@date", chart.PTDDate.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture))
-                                     Next
-                                 End Sub)
+            Return ExecuteEach(charts, "INSERT INTO CHART_OUT (SOURCE, REF_SLNO, DOCODE, CSCODE, PTDDATE, PTNO, CTYPE, TAKENBY, REMARKS, OUTDATE)" &
+                               " SELECT 'APP', a.DONTOKEN, a.DOCODE, a.CSCODE, a.PTDDATE, a.PTNO, 'OP', @taken, @remarks, @now FROM APPOINTMENT a" &
+                               " WHERE a.CSCODE = @cscode AND a.DOCODE = @docode AND a.DONTOKEN = @token AND a.PTDDATE = @date" &
+                               " AND NOT EXISTS (SELECT 1 FROM CHART_OUT o WHERE o.SOURCE = 'APP' AND o.CSCODE = a.CSCODE AND o.DOCODE = a.DOCODE" &
+                               " AND o.REF_SLNO = a.DONTOKEN AND o.PTDDATE = a.PTDDATE)",
+                               Function(chart, now) {"@taken", chart.TakenBy, "@remarks", chart.Remarks, "@now", now, "@cscode", chart.CSCode, "@docode", chart.DoCode,
+                                                     "@token", chart.DonToken, "@date", IsoDay(chart.PTDDate)})
         End Function
 
         Public Function PrintPendingChartout(ByVal charts As List(Of MRDRequestChartDto)) As Boolean
-            Return InTransaction(Sub(connection, now)
-                                     For Each chart In charts
-                                         MRDDatabase.Execute(connection, "UPDATE CHART_REQUEST SET CHARTPRINT = 'Y' WHERE SLNO = @slno", "@slno", chart.RR_SLNO)
-                                     Next
-                                 End Sub)
+            Return ExecuteEach(charts, "UPDATE CHART_REQUEST SET CHARTPRINT = 'Y' WHERE SLNO = @slno", Function(chart, now) {"@slno", chart.RR_SLNO})
         End Function
 
         Public Function PrintAppointmentChartout(ByVal charts As List(Of MRDAdvancdeBookChartDto)) As Boolean
-            Return InTransaction(Sub(connection, now)
-                                     For Each chart In charts
-                                         MRDDatabase.Execute(connection, "UPDATE APPOINTMENT SET CHARTPRINT = 'Y' WHERE CSCODE = @cscode AND DOCODE = @docode AND DONTOKEN = @token AND PTDDATE = @date",
-                                             "@cscode", chart.CSCode, "@docode", chart.DoCode, "@token", chart.DonToken, "@date", chart.PTDDate.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture))
-                                     Next
-                                 End Sub)
+            Return ExecuteEach(charts, "UPDATE APPOINTMENT SET CHARTPRINT = 'Y' WHERE CSCODE = @cscode AND DOCODE = @docode AND DONTOKEN = @token AND PTDDATE = @date",
+                               Function(chart, now) {"@cscode", chart.CSCode, "@docode", chart.DoCode, "@token", chart.DonToken, "@date", IsoDay(chart.PTDDate)})
         End Function
 
         ''' <summary>Stores the records department's remark on consultations. The page hands the text in quoted for a SQL literal ('' for ').</summary>
         Public Function SaveRemarksChartout(ByVal remarks As List(Of MRDRRemarksDto)) As Boolean
-            Return InTransaction(Sub(connection, now)
-                                     For Each remark In remarks
-                                         MRDDatabase.Execute(connection, "UPDATE CONSULTATION SET MRDREMARKS = @remarks WHERE SLNO = @slno AND DOCODE = @docode",
-                                             "@remarks", remark.Remarks.Replace("''", "'"), "@slno", remark.RR_SLNO, "@docode", remark.DoCode)
-                                     Next
-                                 End Sub)
+            Return ExecuteEach(remarks, "UPDATE CONSULTATION SET MRDREMARKS = @remarks WHERE SLNO = @slno AND DOCODE = @docode",
+                               Function(remark, now) {"@remarks", remark.Remarks.Replace("''", "'"), "@slno", remark.RR_SLNO, "@docode", remark.DoCode})
         End Function
 
         ''' <summary>Stores a chart out's description; False when no chart out has these keys. The text comes quoted as in SaveRemarksChartout.</summary>
@@ -159,7 +134,7 @@ Namespace Cylaza.Mediware.CAS.Domain
             End Using
         End Function
 
-        Private Function List(ByVal sql As String, ByVal fromDate As String, ByVal toDate As String, ByVal ptno As String, ByVal lastEMR As Integer, ByVal ParamArray more() As Object) As DataTable
+        Private Function FilteredList(ByVal sql As String, ByVal fromDate As String, ByVal toDate As String, ByVal ptno As String, ByVal lastEMR As Integer, ByVal ParamArray more() As Object) As DataTable
             Dim filters As New List(Of Object) From {"@from", IsoDate(fromDate), "@to", IsoDate(toDate), "@ptno", If(ptno, ""), "@lastEMR", lastEMR,
                                                      "@now", Date.Now.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)}
             filters.AddRange(more)
@@ -170,12 +145,20 @@ Namespace Cylaza.Mediware.CAS.Domain
         Private Shared Function IsoDate(ByVal text As String) As String
             Dim value As Date
             If Not New GenFunction().ConvertToDate(text, value, "dd/MM/yyyy") Then Return Nothing
+            Return IsoDay(value)
+        End Function
+
+        Private Shared Function IsoDay(ByVal value As Date) As String
             Return value.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture)
         End Function
 
-        Private Shared Function InTransaction(ByVal work As Action(Of SqliteConnection, String)) As Boolean
+        ' Runs the statement once for each item, in one transaction; the parameters may use the time of the save.
+        Private Shared Function ExecuteEach(Of T)(ByVal items As IEnumerable(Of T), ByVal sql As String, ByVal parameters As Func(Of T, String, Object())) As Boolean
+            Dim now = Date.Now.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
             Using connection = MRDDatabase.Open(), transaction = connection.BeginTransaction()
-                work(connection, Date.Now.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture))
+                For Each item In items
+                    MRDDatabase.Execute(connection, sql, parameters(item, now))
+                Next
                 transaction.Commit()
                 Return True
             End Using
