@@ -158,11 +158,12 @@ Public Class BrowserTests
         Await Click("#mnuChartoutList")
         Await Row("PT00000001").Locator(".cldesc").ClickAsync()
         Assert.True(Await page.IsVisibleAsync("#Divdescript"))
+        Assert.Equal("Records Clerk", Await page.EvaluateAsync(Of String)("() => $('#lblDescUser').text()"))
         Assert.Equal("to OPD", Await page.InputValueAsync("#DoctorContentPlaceHolder_txtDesc"))
         Await page.FillAsync("#DoctorContentPlaceHolder_txtDesc", "back by evening")
         Await Click("#btnSaveDesc")
         Assert.Equal("back by evening", site.Run("SELECT REMARKS FROM CHART_OUT"))
-        Assert.Equal("Description saved", Await page.InnerTextAsync("#lblAlertText"))
+        Assert.Equal("Description saved by Records Clerk", Await page.InnerTextAsync("#lblAlertText"))
     End Function
 
     <Fact>
