@@ -24,13 +24,19 @@ Namespace Cylaza.Mediware.CAS.Domain
             "CASE WHEN (SELECT COUNT(*) FROM CONSULTATION m WHERE m.PTNO = p.PTNO " &
             "AND (@from IS NULL OR date(m.VISITDATE) BETWEEN @from AND @to)) > 1 THEN 'Y' ELSE 'N' END AS MultipleVisit"
 
+        ' A demand list's row (alias r, v or a) has no chart out yet: the rule of the lists and of the saves.
+        Private Const PendingNotOut As String = "NOT EXISTS (SELECT 1 FROM CHART_OUT o WHERE o.SOURCE = 'PENDING' AND o.REF_SLNO = r.SLNO)"
+        Private Const ConsultNotOut As String = "NOT EXISTS (SELECT 1 FROM CHART_OUT o WHERE o.SOURCE = 'CONSULT' AND o.REF_SLNO = v.SLNO AND o.DOCODE = v.DOCODE)"
+        Private Const AppointmentNotOut As String = "NOT EXISTS (SELECT 1 FROM CHART_OUT o WHERE o.SOURCE = 'APP' AND o.CSCODE = a.CSCODE" &
+            " AND o.DOCODE = a.DOCODE AND o.REF_SLNO = a.DONTOKEN AND o.PTDDATE = a.PTDDATE)"
+
         Public Function GetPendingRequestChart(ByVal fromDate As String, ByVal toDate As String, ByVal ptno As String, ByVal lastEMR As Integer) As DataTable
             Return FilteredList("SELECT r.REQDATE AS REQDATE, r.SLNO AS SLNO, r.DOCODE AS DOCODE, '' AS CSCODE, '' AS VSC_MRDREMARKS, r.PTNO AS PTNO, " &
                         "'PENDING' AS MenuType, NULL AS CMC_CHECKINSLNO, r.OUTLET AS OUTLET, r.REQBY AS REQBY, d.DPC_DESC AS Dpc_Desc, '' AS SESION, " &
                         "'N' AS OPC_TOKEN_CHK, '' AS TOKEN, '' AS TSLNO, NULL AS BK_SLNO, 'N' AS REFDOCODE, r.EMERGENCY AS EMERGENCY, 'N' AS BARCODE, " &
                         "'N' AS VISITCANCEL, r.REQREMARKS AS REQREMARKS, NULL AS TAKENBY, r.CHARTPRINT AS CHARTPRINT, " & PatientColumns & ", " & MultipleVisitColumn &
                         " FROM CHART_REQUEST r JOIN PATIENT p ON p.PTNO = r.PTNO LEFT JOIN DOCTOR d ON d.DOCODE = r.DOCODE" &
-                        " WHERE NOT EXISTS (SELECT 1 FROM CHART_OUT o WHERE o.SOURCE = 'PENDING' AND o.REF_SLNO = r.SLNO)" &
+                        " WHERE " & PendingNotOut &
                         " AND (@ptno = '' OR r.PTNO = @ptno) AND (@from IS NULL OR date(r.REQDATE) BETWEEN @from AND @to) ORDER BY r.REQDATE, r.SLNO",
                         fromDate, toDate, ptno, lastEMR)
         End Function
@@ -43,7 +49,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                         "v.BARCODE AS BARCODE, v.VISITCANCEL AS VISITCANCEL, '' AS REQREMARKS, NULL AS TAKENBY, v.CHARTPRINT AS CHARTPRINT, " &
                         "v.USC_NAME AS Usc_Name, v.CNC_DESC AS Cnc_Desc, " & PatientColumns & ", " & MultipleVisitColumn &
                         " FROM CONSULTATION v JOIN PATIENT p ON p.PTNO = v.PTNO JOIN DOCTOR d ON d.DOCODE = v.DOCODE" &
-                        " WHERE NOT EXISTS (SELECT 1 FROM CHART_OUT o WHERE o.SOURCE = 'CONSULT' AND o.REF_SLNO = v.SLNO AND o.DOCODE = v.DOCODE)" &
+                        " WHERE " & ConsultNotOut &
                         " AND (@print = '' OR v.CHARTPRINT = @print)" &
                         " AND (@ptno = '' OR v.PTNO = @ptno) AND (@from IS NULL OR date(v.VISITDATE) BETWEEN @from AND @to) ORDER BY v.VISITDATE, v.SLNO",
                         fromDate, toDate, ptno, lastEMR, "@print", If(status = "P", "N", If(status, "")))
@@ -55,8 +61,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                         "'Y' AS OPC_TOKEN_CHK, a.DONTOKEN AS TOKEN, a.DONTOKEN AS TSLNO, a.BK_SLNO AS BK_SLNO, 'N' AS REFDOCODE, a.EMERGENCY AS EMERGENCY, " &
                         "'N' AS BARCODE, 'N' AS VISITCANCEL, '' AS REQREMARKS, NULL AS TAKENBY, a.CHARTPRINT AS CHARTPRINT, " & PatientColumns & ", " & MultipleVisitColumn &
                         " FROM APPOINTMENT a JOIN PATIENT p ON p.PTNO = a.PTNO JOIN DOCTOR d ON d.DOCODE = a.DOCODE" &
-                        " WHERE NOT EXISTS (SELECT 1 FROM CHART_OUT o WHERE o.SOURCE = 'APP' AND o.CSCODE = a.CSCODE AND o.DOCODE = a.DOCODE" &
-                        " AND o.REF_SLNO = a.DONTOKEN AND o.PTDDATE = a.PTDDATE)" &
+                        " WHERE " & AppointmentNotOut &
                         " AND (@ptno = '' OR a.PTNO = @ptno) AND (@from IS NULL OR a.PTDDATE BETWEEN @from AND @to) ORDER BY a.PTDDATE, a.DONTOKEN",
                         fromDate, toDate, ptno, lastEMR)
         End Function
@@ -90,14 +95,14 @@ Namespace Cylaza.Mediware.CAS.Domain
         Public Function SavePendingChartout(ByVal charts As List(Of MRDRequestChartDto)) As Boolean
             Return ExecuteEach(charts, "INSERT INTO CHART_OUT (SOURCE, REF_SLNO, DOCODE, PTNO, CTYPE, TAKENBY, REMARKS, OUTDATE)" &
                                " SELECT 'PENDING', r.SLNO, r.DOCODE, r.PTNO, r.VISITTYPE, @taken, @remarks, @now FROM CHART_REQUEST r WHERE r.SLNO = @slno" &
-                               " AND NOT EXISTS (SELECT 1 FROM CHART_OUT o WHERE o.SOURCE = 'PENDING' AND o.REF_SLNO = r.SLNO)",
+                               " AND " & PendingNotOut,
                                Function(chart, now) {"@taken", chart.RRC_TAKEN, "@remarks", chart.Remarks, "@now", now, "@slno", chart.RR_SLNO})
         End Function
 
         Public Function SaveConsultChartout(ByVal charts As List(Of MRDVisitChartDto)) As Boolean
             Return ExecuteEach(charts.Where(Function(c) c.Checked), "INSERT INTO CHART_OUT (SOURCE, REF_SLNO, DOCODE, PTNO, CTYPE, TAKENBY, REMARKS, OUTDATE)" &
                                " SELECT 'CONSULT', v.SLNO, v.DOCODE, v.PTNO, 'OP', @taken, @remarks, @now FROM CONSULTATION v WHERE v.SLNO = @slno AND v.DOCODE = @docode" &
-                               " AND NOT EXISTS (SELECT 1 FROM CHART_OUT o WHERE o.SOURCE = 'CONSULT' AND o.REF_SLNO = v.SLNO AND o.DOCODE = v.DOCODE)",
+                               " AND " & ConsultNotOut,
                                Function(chart, now) {"@taken", chart.RRC_TAKEN, "@remarks", chart.Remarks, "@now", now, "@slno", chart.RR_SLNO, "@docode", chart.DoCode})
         End Function
 
@@ -105,8 +110,7 @@ Namespace Cylaza.Mediware.CAS.Domain
             Return ExecuteEach(charts, "INSERT INTO CHART_OUT (SOURCE, REF_SLNO, DOCODE, CSCODE, PTDDATE, PTNO, CTYPE, TAKENBY, REMARKS, OUTDATE)" &
                                " SELECT 'APP', a.DONTOKEN, a.DOCODE, a.CSCODE, a.PTDDATE, a.PTNO, 'OP', @taken, @remarks, @now FROM APPOINTMENT a" &
                                " WHERE a.CSCODE = @cscode AND a.DOCODE = @docode AND a.DONTOKEN = @token AND a.PTDDATE = @date" &
-                               " AND NOT EXISTS (SELECT 1 FROM CHART_OUT o WHERE o.SOURCE = 'APP' AND o.CSCODE = a.CSCODE AND o.DOCODE = a.DOCODE" &
-                               " AND o.REF_SLNO = a.DONTOKEN AND o.PTDDATE = a.PTDDATE)",
+                               " AND " & AppointmentNotOut,
                                Function(chart, now) {"@taken", chart.TakenBy, "@remarks", chart.Remarks, "@now", now, "@cscode", chart.CSCode, "@docode", chart.DoCode,
                                                      "@token", chart.DonToken, "@date", IsoDay(chart.PTDDate)})
         End Function
@@ -136,7 +140,7 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         Private Function FilteredList(ByVal sql As String, ByVal fromDate As String, ByVal toDate As String, ByVal ptno As String, ByVal lastEMR As Integer, ByVal ParamArray more() As Object) As DataTable
             Dim filters As New List(Of Object) From {"@from", IsoDate(fromDate), "@to", IsoDate(toDate), "@ptno", If(ptno, ""), "@lastEMR", lastEMR,
-                                                     "@now", Date.Now.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)}
+                                                     "@now", Timestamp()}
             filters.AddRange(more)
             Return MRDDatabase.Query(sql, filters.ToArray())
         End Function
@@ -152,9 +156,14 @@ Namespace Cylaza.Mediware.CAS.Domain
             Return value.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture)
         End Function
 
+        ' Now, as the database's DATETIME text.
+        Private Shared Function Timestamp() As String
+            Return Date.Now.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
+        End Function
+
         ' Runs the statement once for each item, in one transaction; the parameters may use the time of the save.
         Private Shared Function ExecuteEach(Of T)(ByVal items As IEnumerable(Of T), ByVal sql As String, ByVal parameters As Func(Of T, String, Object())) As Boolean
-            Dim now = Date.Now.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
+            Dim now = Timestamp()
             Using connection = MRDDatabase.Open(), transaction = connection.BeginTransaction()
                 For Each item In items
                     MRDDatabase.Execute(connection, sql, parameters(item, now))
