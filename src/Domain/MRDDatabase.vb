@@ -22,6 +22,11 @@ Namespace Cylaza.Mediware.CAS.Domain
             End Using
         End Function
 
+        ''' <summary>The records department's settings row.</summary>
+        Friend Shared Function Settings() As DataRow
+            Return Query("SELECT * FROM MRD_SETTINGS WHERE ID = 1").Rows(0)
+        End Function
+
         Friend Shared Function Execute(ByVal connection As SqliteConnection, ByVal sql As String, ByVal ParamArray parameters() As Object) As Integer
             Using command = NewCommand(connection, sql, parameters)
                 Return command.ExecuteNonQuery()

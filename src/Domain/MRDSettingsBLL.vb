@@ -3,7 +3,7 @@ Imports Cylaza.Mediware.CAS.Core
 Namespace Cylaza.Mediware.CAS.Domain
     Public Class MRDSettingsBLL
         Public Function GetMRDSettngs() As MRDSettingsDto
-            Dim row = MRDDatabase.Query("SELECT * FROM MRD_SETTINGS WHERE ID = 1").Rows(0)
+            Dim row = MRDDatabase.Settings()
             Return New MRDSettingsDto With {
                 .ServiceNumberRights = row("SERVICENO_RIGHTS") = "Y",
                 .MrdNoRights = row("MRDNO_RIGHTS") = "Y",

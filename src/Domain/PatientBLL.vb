@@ -7,7 +7,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         Public Function PatientNumberConvert(ByVal ptno As String) As String
             Dim typed = ptno.Trim.ToUpperInvariant
             If typed = "" OrElse Not typed.All(AddressOf Char.IsDigit) Then Return typed
-            Dim row = MRDDatabase.Query("SELECT PTNO_PREFIX, PTNO_LENGTH FROM MRD_SETTINGS WHERE ID = 1").Rows(0)
+            Dim row = MRDDatabase.Settings()
             Dim prefix = CStr(row("PTNO_PREFIX"))
             Return prefix & typed.PadLeft(CInt(row("PTNO_LENGTH")) - prefix.Length, "0"c)
         End Function
