@@ -20,8 +20,10 @@ Partial Class MRD_RequestedChartIssue
             Dim _CANewRegistrationBLL As New Cylaza.Mediware.CAS.Domain.CANewRegistrationBLL()
             Dim StrMinusTime As Boolean = False
             StrToken = _CANewRegistrationBLL.CheckTokenorTime
+            ViewState("StrToken") = StrToken
             LoadRefreshTime()
         End If
+        StrToken = ViewState("StrToken")
         SetPager()
     End Sub
 #End Region
@@ -312,6 +314,8 @@ Partial Class MRD_RequestedChartIssue
         Catch ex As Exception
             Dim _genFn As New GenFunction
             _genFn.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            Session("ChartPrintData") = Nothing
+            RunScript("ShowError('Error',' Failed to load chart list');", False)
             Return False
         End Try
     End Function
