@@ -13,12 +13,8 @@ Partial Class MRD_RequestedChartIssue
 #Region "Page event"
     Protected Sub Page_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         If (Not IsPostBack()) Then
-            Dim _genFun As New GenFunction
-            Dim _menuBLL As New Cylaza.Mediware.CAS.Domain.MenuBLL()
-            Dim dtMenu As New DataTable()
             _genFun.CheckSession()
             Dim _CANewRegistrationBLL As New Cylaza.Mediware.CAS.Domain.CANewRegistrationBLL()
-            Dim StrMinusTime As Boolean = False
             StrToken = _CANewRegistrationBLL.CheckTokenorTime
             ViewState("StrToken") = StrToken
             LoadRefreshTime()
@@ -30,16 +26,11 @@ Partial Class MRD_RequestedChartIssue
 #Region "Functions"
     Public Function LoadChartRequstLst(MenuName As String) As Boolean
         Dim _chartRequestDt As New DataTable()
-        Dim dtMenu As New DataTable()
-
-        Dim LastEMR As Integer
         Dim dtLastsurg, dtLastOpAp As Date
-        Dim stryear As String
         Dim _menuBLL As New Cylaza.Mediware.CAS.Domain.MenuBLL()
         Dim _mrdReuestChartBLL As New Cylaza.Mediware.CAS.Domain.MRDRequestChartBLL()
         Dim objMRDSettingsDto As New Cylaza.Mediware.CAS.Core.MRDSettingsDto()
         Dim _mrdSettingsBLL As New Cylaza.Mediware.CAS.Domain.MRDSettingsBLL()
-        Dim chartstatus, strPage As String
         Dim StrLastVisitConsultation As String = ""
         Dim StrMenuCancel As Boolean = False
         Dim _ChartStatus As String = ""
@@ -329,26 +320,8 @@ Partial Class MRD_RequestedChartIssue
         LoadChartRequstLst(hidMenu.Value)
     End Sub
     Protected Sub grdChartList_RowdataBound(sender As Object, e As System.Web.UI.WebControls.GridViewRowEventArgs) Handles grdChartList.RowDataBound
-        Dim _chartPrintDatasource As DataTable
-        Dim _menuBLL As New Cylaza.Mediware.CAS.Domain.MenuBLL()
-        Dim _MRDBLL As New Cylaza.Mediware.CAS.Domain.MRDBLL
-        Dim objMRDSettingsDto As New Cylaza.Mediware.CAS.Core.MRDSettingsDto()
-        Dim _mrdSettingsBLL As New Cylaza.Mediware.CAS.Domain.MRDSettingsBLL()
-        Dim StrTime As String = ""
-        Dim strNotInMRD As String
-        Dim StrChkConsult As String
-        Dim StrPrintstatus As String = ""
-        Dim StrNoDoctor As String
-        Dim StrRights As Boolean = False
-        Dim StrDoctorColor As String = ""
-        _chartPrintDatasource = New DataTable()
-        objMRDSettingsDto = _mrdSettingsBLL.GetMRDSettngs()
-        StrNoDoctor = ""
-        strNotInMRD = ""
-        StrChkConsult = ""
         If (e.Row.DataItemIndex >= 0) Then
             Dim StrMissChartStatus = CType(e.Row.FindControl("hdnmiss"), HtmlInputHidden).Value
-            Dim strPtNo = CType(e.Row.FindControl("lblPatientId"), Label).Text
             CType(e.Row.FindControl("ImgMissChart"), HtmlImage).Visible = False
             CType(e.Row.FindControl("ImgNotInMRD"), HtmlImage).Visible = False
             CType(e.Row.FindControl("ImgApprovalReq"), HtmlImage).Visible = False
@@ -570,15 +543,6 @@ Partial Class MRD_RequestedChartIssue
     End Sub
     Protected Sub btnShow_Click(sender As Object, e As EventArgs) Handles btnShow.Click
         Dim _pageName As String = hidMenu.Value
-        Dim Cid As String
-        Dim intCategory As String
-        Dim StrRoute As String
-        Dim strApptStatus As String
-        Dim strInPatApptStatus As String
-        Dim MainContent As DataSet
-        Dim dtStatus As DataTable
-        Dim intinv As Integer
-        Dim StrSelVals() As String
         Try
             If _pageName = "PENDING" Then
                 RunScript("hide_indications()", True)
@@ -618,8 +582,6 @@ Partial Class MRD_RequestedChartIssue
         Dim _genFn As New GenFunction
         Dim _listMrdReqChartDto As New List(Of MRDRRemarksDto)
         Dim _mrdReqChartDto As New MRDRRemarksDto
-        Dim Opcode As Integer
-        Dim StrRemarks As String
         Try
             _mrdReqChartDto.RR_SLNO = paramData("Vsc_slno")
             _mrdReqChartDto.DoCode = paramData("DoCode")
@@ -639,13 +601,8 @@ Partial Class MRD_RequestedChartIssue
     Public Shared Function GetPatientNumber(ByVal paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
         Dim _genFn As New GenFunction
         Try
-            Dim _mrdReuestChartBLL As New Cylaza.Mediware.CAS.Domain.MRDRequestChartBLL()
             Dim dictDoctors As New Dictionary(Of String, String)
-            Dim StrLastVisitConsultationAppoinment As String
-            Dim dtDoctors As New DataTable
             Dim StrLastVisitConsultation As String = ""
-            Dim StrLastVisitConsultationInpatient As String
-            StrLastVisitConsultationInpatient = ""
             If paramData("ptno").Trim.Length > 0 Then
                 Dim _patientBLL As New Cylaza.Mediware.CAS.Domain.PatientBLL()
                 StrLastVisitConsultation = _patientBLL.PatientNumberConvert(paramData("ptno"))
@@ -661,9 +618,6 @@ Partial Class MRD_RequestedChartIssue
     <WebMethod()> _
     Public Shared Function SaveDescription(ByVal paramData As Dictionary(Of String, String)) As String
         Dim _mrdReuestChartBLL As New Cylaza.Mediware.CAS.Domain.MRDRequestChartBLL()
-        Dim StrRemarks As String = ""
-        Dim _genFn As New GenFunction
-        Dim StrStatus As String = "N"
         Try
             If paramData("Descrpt") <> "" Then
                 If _mrdReuestChartBLL.SaveChartDescription(paramData("VscSlno"), paramData("DoCode"), paramData("Descrpt").Replace("'", "''")) Then
@@ -675,8 +629,8 @@ Partial Class MRD_RequestedChartIssue
                 Return "failure"
             End If
         Catch ex As System.Exception
-            Dim _genFnLog As New GenFunction
-            _genFnLog.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            Dim _genFn As New GenFunction
+            _genFn.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
             Return "failure"
         End Try
     End Function
