@@ -29,7 +29,7 @@ Partial Class MRD_RequestedChartIssue
         Dim dtLastsurg, dtLastOpAp As Date
         Dim _menuBLL As New Cylaza.Mediware.CAS.Domain.MenuBLL()
         Dim _mrdReuestChartBLL As New Cylaza.Mediware.CAS.Domain.MRDRequestChartBLL()
-        Dim objMRDSettingsDto As New Cylaza.Mediware.CAS.Core.MRDSettingsDto()
+        Dim objMRDSettingsDto As Cylaza.Mediware.CAS.Core.MRDSettingsDto
         Dim _mrdSettingsBLL As New Cylaza.Mediware.CAS.Domain.MRDSettingsBLL()
         Dim StrLastVisitConsultation As String = ""
         Dim StrMenuCancel As Boolean = False
@@ -53,7 +53,7 @@ Partial Class MRD_RequestedChartIssue
                     _chartRequestDt = _mrdReuestChartBLL.GetPendingRequestChart(Nothing, Nothing, StrLastVisitConsultation, objMRDSettingsDto.LastEMRConsultation)
                 End If
                 If objMRDSettingsDto.chartApprovalRights = True Then
-                    Dim dtMenuRights As New DataTable
+                    Dim dtMenuRights As DataTable
                     dtMenuRights = _menuBLL.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "MD", "S", "")
                     If dtMenuRights IsNot Nothing Then
                         If dtMenuRights.Rows.Count > 0 Then
@@ -237,7 +237,7 @@ Partial Class MRD_RequestedChartIssue
                 RunScript("hide_indications()", True)
                 Session("ChartPrintData") = _chartRequestDt ' Alternate way of datatable and use for Print
             ElseIf MenuName = "CHARTOUT" Then
-                strChartOutType = ddlvsttype.Value.ToString.Trim
+                strChartOutType = ddlvsttype.Value.Trim
                 If ChkDate.Checked = True Then
                     _chartRequestDt = _mrdReuestChartBLL.ChartoutList(txtSheduleDate.Value, txtSheduleToDate.Value, StrLastVisitConsultation, strChartOutType)
                 Else
@@ -249,7 +249,7 @@ Partial Class MRD_RequestedChartIssue
                     _chartRequestDt.Columns.Add("Usc_Name")
                     _chartRequestDt.Columns.Add("Cnc_Desc")
 
-                    Dim _dtChck As New DataTable()
+                    Dim _dtChck As DataTable
                     If ChkDate.Checked Then
                         _dtChck = _mrdReuestChartBLL.GetMultipleVisit(txtSheduleDate.Value, txtSheduleToDate.Value, StrLastVisitConsultation)
                     Else
@@ -388,25 +388,23 @@ Partial Class MRD_RequestedChartIssue
         Dim listRequestChartDto As New List(Of MRDRequestChartDto)
         Dim listAppointmentChart As New List(Of MRDAdvancdeBookChartDto)
         Dim _mrdReuestChartBLL As New Cylaza.Mediware.CAS.Domain.MRDRequestChartBLL()
-        Dim _genFun As New GenFunction
         Dim listVisitChartDto As New List(Of MRDVisitChartDto)
         Try
             If hidMenu.Value = "PENDING" Then
-                Dim grdView = grdChartList
                 For I = 0 To grdChartList.Rows.Count - 1
                     Dim _grdRequestChart As New MRDRequestChartDto
-                    Dim chkChartout As New HtmlInputCheckBox
+                    Dim chkChartout As HtmlInputCheckBox
                     Dim StrTakenBy As String = ""
-                    chkChartout = CType(grdView.Rows(I).FindControl("chkChartout"), HtmlInputCheckBox)
-                    StrTakenBy = CType(grdView.Rows(I).FindControl("txtTakenby"), HtmlInputControl).Value.Trim
+                    chkChartout = CType(grdChartList.Rows(I).FindControl("chkChartout"), HtmlInputCheckBox)
+                    StrTakenBy = CType(grdChartList.Rows(I).FindControl("txtTakenby"), HtmlInputControl).Value.Trim
                     If chkChartout.Checked Then
                         If StrTakenBy = "" Then
                             RunScript("ShowError('Warning','Taken by should be mandatory');", False)
                             Return False
                         End If
-                        _grdRequestChart.RR_SLNO = CType(grdView.Rows(I).FindControl("hidRRlNo"), HtmlInputHidden).Value.Trim
-                        _grdRequestChart.RRC_TAKEN = CType(grdView.Rows(I).FindControl("txtTakenby"), HtmlInputControl).Value.Trim
-                        _grdRequestChart.Remarks = CType(grdView.Rows(I).FindControl("txtRem"), HtmlInputControl).Value.Trim
+                        _grdRequestChart.RR_SLNO = CType(grdChartList.Rows(I).FindControl("hidRRlNo"), HtmlInputHidden).Value.Trim
+                        _grdRequestChart.RRC_TAKEN = CType(grdChartList.Rows(I).FindControl("txtTakenby"), HtmlInputControl).Value.Trim
+                        _grdRequestChart.Remarks = CType(grdChartList.Rows(I).FindControl("txtRem"), HtmlInputControl).Value.Trim
                         listRequestChartDto.Add(_grdRequestChart)
                     End If
                 Next
@@ -419,23 +417,22 @@ Partial Class MRD_RequestedChartIssue
                     RunScript("hide_indications();hide_substitute();$('#mnuPendingChart').click();", False)
                 End If
             ElseIf hidMenu.Value = "CONSULT" Then
-                Dim grdView = grdChartList
                 For J = 0 To grdChartList.Rows.Count - 1
                     Dim _grdVisitchart As New MRDVisitChartDto()
-                    Dim chkChartout As New HtmlInputCheckBox
+                    Dim chkChartout As HtmlInputCheckBox
                     Dim StrTakenBy As String = ""
-                    chkChartout = CType(grdView.Rows(J).FindControl("chkChartout"), HtmlInputCheckBox)
-                    StrTakenBy = CType(grdView.Rows(J).FindControl("txtTakenby"), HtmlInputControl).Value.Trim
+                    chkChartout = CType(grdChartList.Rows(J).FindControl("chkChartout"), HtmlInputCheckBox)
+                    StrTakenBy = CType(grdChartList.Rows(J).FindControl("txtTakenby"), HtmlInputControl).Value.Trim
                     If chkChartout.Checked Then
                         If StrTakenBy = "" Then
                             RunScript("ShowError('Warning','Taken by should be Mandatory');", False)
                             Return False
                         End If
 
-                        _grdVisitchart.RR_SLNO = CType(grdView.Rows(J).FindControl("hidRRlNo"), HtmlInputHidden).Value.Trim
-                        _grdVisitchart.RRC_TAKEN = CType(grdView.Rows(J).FindControl("txtTakenby"), HtmlInputControl).Value.Trim
-                        _grdVisitchart.DoCode = CType(grdView.Rows(J).FindControl("hidDoCode"), HtmlInputControl).Value.Trim
-                        _grdVisitchart.Remarks = CType(grdView.Rows(J).FindControl("txtRem"), HtmlInputControl).Value.Trim
+                        _grdVisitchart.RR_SLNO = CType(grdChartList.Rows(J).FindControl("hidRRlNo"), HtmlInputHidden).Value.Trim
+                        _grdVisitchart.RRC_TAKEN = CType(grdChartList.Rows(J).FindControl("txtTakenby"), HtmlInputControl).Value.Trim
+                        _grdVisitchart.DoCode = CType(grdChartList.Rows(J).FindControl("hidDoCode"), HtmlInputControl).Value.Trim
+                        _grdVisitchart.Remarks = CType(grdChartList.Rows(J).FindControl("txtRem"), HtmlInputControl).Value.Trim
                         _grdVisitchart.Checked = chkChartout.Checked
                         listVisitChartDto.Add(_grdVisitchart)
                     End If
@@ -449,26 +446,25 @@ Partial Class MRD_RequestedChartIssue
                     RunScript("$('#DivVcancel').hide();", False)
                 End If
             ElseIf hidMenu.Value = "APPOINMENT" Then
-                Dim grdView = grdChartList
                 For L = 0 To grdChartList.Rows.Count - 1
                     Dim _grdAppontmentChart As New MRDAdvancdeBookChartDto()
-                    Dim chkChartout As New HtmlInputCheckBox
+                    Dim chkChartout As HtmlInputCheckBox
                     Dim StrTakenBy As String = ""
-                    chkChartout = CType(grdView.Rows(L).FindControl("chkChartout"), HtmlInputCheckBox)
-                    StrTakenBy = CType(grdView.Rows(L).FindControl("txtTakenby"), HtmlInputControl).Value.Trim
+                    chkChartout = CType(grdChartList.Rows(L).FindControl("chkChartout"), HtmlInputCheckBox)
+                    StrTakenBy = CType(grdChartList.Rows(L).FindControl("txtTakenby"), HtmlInputControl).Value.Trim
                     If chkChartout.Checked Then
                         If StrTakenBy = "" Then
                             RunScript("ShowError('Warning','Taken by should be mandatory');", False)
                             Return False
                         End If
 
-                        _grdAppontmentChart.CSCode = CType(grdView.Rows(L).FindControl("hidCSCode"), HtmlInputHidden).Value.Trim
-                        _grdAppontmentChart.DoCode = CType(grdView.Rows(L).FindControl("hidDoCode"), HtmlInputControl).Value.Trim
-                        _grdAppontmentChart.DonToken = CType(grdView.Rows(L).FindControl("hidRRlNo"), HtmlInputHidden).Value.Trim
-                        _genFun.ConvertToDate(CType(grdView.Rows(L).FindControl("lblRequestDate"), Label).Text.Trim, _grdAppontmentChart.PTDDate, "dd/MM/yyyy")
-                        _grdAppontmentChart.PTNO = CType(grdView.Rows(L).FindControl("lblPatientId"), Label).Text.Trim
-                        _grdAppontmentChart.TakenBy = CType(grdView.Rows(L).FindControl("txtTakenby"), HtmlInputControl).Value.Trim
-                        _grdAppontmentChart.Remarks = CType(grdView.Rows(L).FindControl("txtRem"), HtmlInputControl).Value.Trim
+                        _grdAppontmentChart.CSCode = CType(grdChartList.Rows(L).FindControl("hidCSCode"), HtmlInputHidden).Value.Trim
+                        _grdAppontmentChart.DoCode = CType(grdChartList.Rows(L).FindControl("hidDoCode"), HtmlInputControl).Value.Trim
+                        _grdAppontmentChart.DonToken = CType(grdChartList.Rows(L).FindControl("hidRRlNo"), HtmlInputHidden).Value.Trim
+                        _genFun.ConvertToDate(CType(grdChartList.Rows(L).FindControl("lblRequestDate"), Label).Text.Trim, _grdAppontmentChart.PTDDate, "dd/MM/yyyy")
+                        _grdAppontmentChart.PTNO = CType(grdChartList.Rows(L).FindControl("lblPatientId"), Label).Text.Trim
+                        _grdAppontmentChart.TakenBy = CType(grdChartList.Rows(L).FindControl("txtTakenby"), HtmlInputControl).Value.Trim
+                        _grdAppontmentChart.Remarks = CType(grdChartList.Rows(L).FindControl("txtRem"), HtmlInputControl).Value.Trim
                         listAppointmentChart.Add(_grdAppontmentChart)
                     End If
                 Next
@@ -494,13 +490,12 @@ Partial Class MRD_RequestedChartIssue
         Dim listVisitChartDto As New List(Of MRDVisitChartDto)
         Try
             If hidMenu.Value = "PENDING" Then
-                Dim grdView = grdChartList
                 For I = 0 To grdChartList.Rows.Count - 1
                     Dim _grdRequestChart As New MRDRequestChartDto
-                    Dim ChkPrinthide As New HtmlInputHidden
-                    ChkPrinthide = CType(grdView.Rows(I).FindControl("ChkPrinthide"), HtmlInputHidden)
+                    Dim ChkPrinthide As HtmlInputHidden
+                    ChkPrinthide = CType(grdChartList.Rows(I).FindControl("ChkPrinthide"), HtmlInputHidden)
                     If ChkPrinthide.Value = "Y" Then
-                        _grdRequestChart.RR_SLNO = CType(grdView.Rows(I).FindControl("hidRRlNo"), HtmlInputHidden).Value.Trim
+                        _grdRequestChart.RR_SLNO = CType(grdChartList.Rows(I).FindControl("hidRRlNo"), HtmlInputHidden).Value.Trim
                         listRequestChartDto.Add(_grdRequestChart)
                     End If
                 Next
@@ -508,16 +503,15 @@ Partial Class MRD_RequestedChartIssue
                     RunScript("$('#mnuPendingChart').click();", False)
                 End If
             ElseIf hidMenu.Value = "APPOINMENT" Then
-                Dim grdView = grdChartList
                 For L = 0 To grdChartList.Rows.Count - 1
                     Dim _grdAppontmentChart As New MRDAdvancdeBookChartDto()
-                    Dim ChkPrinthide As New HtmlInputHidden
-                    ChkPrinthide = CType(grdView.Rows(L).FindControl("ChkPrinthide"), HtmlInputHidden)
+                    Dim ChkPrinthide As HtmlInputHidden
+                    ChkPrinthide = CType(grdChartList.Rows(L).FindControl("ChkPrinthide"), HtmlInputHidden)
                     If ChkPrinthide.Value = "Y" Then
-                        _grdAppontmentChart.CSCode = CType(grdView.Rows(L).FindControl("hidCSCode"), HtmlInputHidden).Value.Trim
-                        _grdAppontmentChart.DoCode = CType(grdView.Rows(L).FindControl("hidDoCode"), HtmlInputControl).Value.Trim
-                        _grdAppontmentChart.DonToken = CType(grdView.Rows(L).FindControl("hidRRlNo"), HtmlInputHidden).Value.Trim
-                        _genFun.ConvertToDate(CType(grdView.Rows(L).FindControl("lblRequestDate"), Label).Text.Trim, _grdAppontmentChart.PTDDate, "dd/MM/yyyy")
+                        _grdAppontmentChart.CSCode = CType(grdChartList.Rows(L).FindControl("hidCSCode"), HtmlInputHidden).Value.Trim
+                        _grdAppontmentChart.DoCode = CType(grdChartList.Rows(L).FindControl("hidDoCode"), HtmlInputControl).Value.Trim
+                        _grdAppontmentChart.DonToken = CType(grdChartList.Rows(L).FindControl("hidRRlNo"), HtmlInputHidden).Value.Trim
+                        _genFun.ConvertToDate(CType(grdChartList.Rows(L).FindControl("lblRequestDate"), Label).Text.Trim, _grdAppontmentChart.PTDDate, "dd/MM/yyyy")
                         listAppointmentChart.Add(_grdAppontmentChart)
                     End If
                 Next
@@ -637,7 +631,7 @@ Partial Class MRD_RequestedChartIssue
     Private Sub LoadRefreshTime()
         Try
             Dim _BLL As New Cylaza.Mediware.CAS.Domain.MRDSettingsBLL()
-            Dim _dto As New MRDSettingsDto
+            Dim _dto As MRDSettingsDto
             _dto = _BLL.GetMRDSettngs()
             If _dto.AutoRefreshCheck = True Then
                 hdnAutoRefreshtime.Value = _dto.AutoRefreshValue
