@@ -26,21 +26,21 @@ Partial Class MRD_RequestedChartIssue
 #Region "Functions"
     Public Function LoadChartRequstLst(MenuName As String) As Boolean
         Dim _chartRequestDt As New DataTable()
-        Dim dtLastsurg, dtLastOpAp As Date
+        Dim dtToDate, dtFromDate As Date
         Dim _menuBLL As New Cylaza.Mediware.CAS.Domain.MenuBLL()
         Dim _mrdReuestChartBLL As New Cylaza.Mediware.CAS.Domain.MRDRequestChartBLL()
         Dim objMRDSettingsDto As Cylaza.Mediware.CAS.Core.MRDSettingsDto
         Dim _mrdSettingsBLL As New Cylaza.Mediware.CAS.Domain.MRDSettingsBLL()
-        Dim StrLastVisitConsultation As String = ""
-        Dim StrMenuCancel As Boolean = False
+        Dim StrPatientNo As String = ""
+        Dim HasApprovalMenu As Boolean = False
         Dim _ChartStatus As String = ""
         Dim strChartOutType As String = ""
         Try
             btnPrint.Enabled = False
             If txtPatient.Value.Trim.Length > 0 Then
-                Dim _patientBLL1 As New Cylaza.Mediware.CAS.Domain.PatientBLL()
-                StrLastVisitConsultation = _patientBLL1.PatientNumberConvert(txtPatient.Value.Trim)
-                RunScript("$('#DoctorContentPlaceHolder_txtPatient').val('" & HttpUtility.JavaScriptStringEncode(StrLastVisitConsultation) & "')", True)
+                Dim _patientBLL As New Cylaza.Mediware.CAS.Domain.PatientBLL()
+                StrPatientNo = _patientBLL.PatientNumberConvert(txtPatient.Value.Trim)
+                RunScript("$('#DoctorContentPlaceHolder_txtPatient').val('" & HttpUtility.JavaScriptStringEncode(StrPatientNo) & "')", True)
             End If
             RunScript("$('#divFilterlist').hide();$('#divRightFilter').hide();$('#chkPrintFilter').hide();$('#lblPrintFilter').hide();", True)
             objMRDSettingsDto = _mrdSettingsBLL.GetMRDSettngs()
@@ -48,9 +48,9 @@ Partial Class MRD_RequestedChartIssue
             Session("ShowMrdNo") = IIf(objMRDSettingsDto.MrdNoRights = True, "Y", "N")
             If MenuName = "PENDING" Then
                 If ChkDate.Checked = True Then
-                    _chartRequestDt = _mrdReuestChartBLL.GetPendingRequestChart(txtSheduleDate.Value, txtSheduleToDate.Value, StrLastVisitConsultation, objMRDSettingsDto.LastEMRConsultation)
+                    _chartRequestDt = _mrdReuestChartBLL.GetPendingRequestChart(txtSheduleDate.Value, txtSheduleToDate.Value, StrPatientNo, objMRDSettingsDto.LastEMRConsultation)
                 Else
-                    _chartRequestDt = _mrdReuestChartBLL.GetPendingRequestChart(Nothing, Nothing, StrLastVisitConsultation, objMRDSettingsDto.LastEMRConsultation)
+                    _chartRequestDt = _mrdReuestChartBLL.GetPendingRequestChart(Nothing, Nothing, StrPatientNo, objMRDSettingsDto.LastEMRConsultation)
                 End If
                 If objMRDSettingsDto.chartApprovalRights = True Then
                     Dim dtMenuRights As DataTable
@@ -58,14 +58,14 @@ Partial Class MRD_RequestedChartIssue
                     If dtMenuRights IsNot Nothing Then
                         If dtMenuRights.Rows.Count > 0 Then
                             If dtMenuRights.Select("CMENU_UNIQUEID='CHARTREQAPPROVAL'", "").Length > 0 Then
-                                StrMenuCancel = True
+                                HasApprovalMenu = True
                                 hdnrights.Value = "1"
                             Else
                                 hdnrights.Value = "0"
                             End If
                         End If
                     End If
-                    If StrMenuCancel = False Then
+                    If HasApprovalMenu = False Then
                         RunScript("HideSelectAll();", True)
                     End If
                 Else
@@ -124,17 +124,17 @@ Partial Class MRD_RequestedChartIssue
                     RunScript("scrolltbl();", True)
                     Return False
                 End If
-                _genFun.ConvertToDate(txtSheduleDate.Value, dtLastOpAp, "dd/MM/yyyy")
-                _genFun.ConvertToDate(txtSheduleToDate.Value, dtLastsurg, "dd/MM/yyyy")
+                _genFun.ConvertToDate(txtSheduleDate.Value, dtFromDate, "dd/MM/yyyy")
+                _genFun.ConvertToDate(txtSheduleToDate.Value, dtToDate, "dd/MM/yyyy")
                 If optPending.Checked Then
                     _ChartStatus = "P"
                 ElseIf optPrinted.Checked Then
                     _ChartStatus = "Y"
                 End If
                 If ChkDate.Checked Then
-                    _chartRequestDt = _mrdReuestChartBLL.GetConsultationRequestChartbypat(txtSheduleDate.Value, txtSheduleToDate.Value, StrLastVisitConsultation, _ChartStatus, objMRDSettingsDto.LastEMRConsultation)
+                    _chartRequestDt = _mrdReuestChartBLL.GetConsultationRequestChartbypat(txtSheduleDate.Value, txtSheduleToDate.Value, StrPatientNo, _ChartStatus, objMRDSettingsDto.LastEMRConsultation)
                 Else
-                    _chartRequestDt = _mrdReuestChartBLL.GetConsultationRequestChartbypat(Nothing, Nothing, StrLastVisitConsultation, _ChartStatus, objMRDSettingsDto.LastEMRConsultation)
+                    _chartRequestDt = _mrdReuestChartBLL.GetConsultationRequestChartbypat(Nothing, Nothing, StrPatientNo, _ChartStatus, objMRDSettingsDto.LastEMRConsultation)
                 End If
 
 
@@ -193,9 +193,9 @@ Partial Class MRD_RequestedChartIssue
                 Session("ChartPrintData") = _chartRequestDt ' Alternate way of datatable and use for Print
             ElseIf MenuName = "APPOINMENT" Then
                 If ChkDate.Checked = True Then
-                    _chartRequestDt = _mrdReuestChartBLL.GetAppointmentChartRequest(txtSheduleDate.Value, txtSheduleToDate.Value, StrLastVisitConsultation, objMRDSettingsDto.LastEMRConsultation)
+                    _chartRequestDt = _mrdReuestChartBLL.GetAppointmentChartRequest(txtSheduleDate.Value, txtSheduleToDate.Value, StrPatientNo, objMRDSettingsDto.LastEMRConsultation)
                 Else
-                    _chartRequestDt = _mrdReuestChartBLL.GetAppointmentChartRequest(Nothing, Nothing, StrLastVisitConsultation, objMRDSettingsDto.LastEMRConsultation)
+                    _chartRequestDt = _mrdReuestChartBLL.GetAppointmentChartRequest(Nothing, Nothing, StrPatientNo, objMRDSettingsDto.LastEMRConsultation)
                 End If
 
                 _chartRequestDt.Columns.Add("CType")
@@ -239,9 +239,9 @@ Partial Class MRD_RequestedChartIssue
             ElseIf MenuName = "CHARTOUT" Then
                 strChartOutType = ddlvsttype.Value.Trim
                 If ChkDate.Checked = True Then
-                    _chartRequestDt = _mrdReuestChartBLL.ChartoutList(txtSheduleDate.Value, txtSheduleToDate.Value, StrLastVisitConsultation, strChartOutType)
+                    _chartRequestDt = _mrdReuestChartBLL.ChartoutList(txtSheduleDate.Value, txtSheduleToDate.Value, StrPatientNo, strChartOutType)
                 Else
-                    _chartRequestDt = _mrdReuestChartBLL.ChartoutList(Nothing, Nothing, StrLastVisitConsultation, strChartOutType)
+                    _chartRequestDt = _mrdReuestChartBLL.ChartoutList(Nothing, Nothing, StrPatientNo, strChartOutType)
                 End If
                 If _chartRequestDt.Rows.Count > 0 Then
                     btnPrint.Enabled = True
@@ -249,14 +249,14 @@ Partial Class MRD_RequestedChartIssue
                     _chartRequestDt.Columns.Add("Usc_Name")
                     _chartRequestDt.Columns.Add("Cnc_Desc")
 
-                    Dim _dtChck As DataTable
+                    Dim _dtMultipleVisit As DataTable
                     If ChkDate.Checked Then
-                        _dtChck = _mrdReuestChartBLL.GetMultipleVisit(txtSheduleDate.Value, txtSheduleToDate.Value, StrLastVisitConsultation)
+                        _dtMultipleVisit = _mrdReuestChartBLL.GetMultipleVisit(txtSheduleDate.Value, txtSheduleToDate.Value, StrPatientNo)
                     Else
-                        _dtChck = _mrdReuestChartBLL.GetMultipleVisit(Nothing, Nothing, StrLastVisitConsultation)
+                        _dtMultipleVisit = _mrdReuestChartBLL.GetMultipleVisit(Nothing, Nothing, StrPatientNo)
                     End If
                     For Each dr As DataRow In _chartRequestDt.Rows
-                        If _dtChck.Select("Pt_no='" & dr("PTNO") & "'", "").Count > 0 Then
+                        If _dtMultipleVisit.Select("Pt_no='" & dr("PTNO") & "'", "").Count > 0 Then
                             dr("MultipleVisit") = "Y"
                         Else
                             dr("MultipleVisit") = "N"
@@ -595,14 +595,14 @@ Partial Class MRD_RequestedChartIssue
     Public Shared Function GetPatientNumber(ByVal paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
         Dim _genFn As New GenFunction
         Try
-            Dim dictDoctors As New Dictionary(Of String, String)
-            Dim StrLastVisitConsultation As String = ""
+            Dim dictPatient As New Dictionary(Of String, String)
+            Dim StrPatientNo As String = ""
             If paramData("ptno").Trim.Length > 0 Then
                 Dim _patientBLL As New Cylaza.Mediware.CAS.Domain.PatientBLL()
-                StrLastVisitConsultation = _patientBLL.PatientNumberConvert(paramData("ptno"))
+                StrPatientNo = _patientBLL.PatientNumberConvert(paramData("ptno"))
             End If
-            dictDoctors.Add("ptno", StrLastVisitConsultation)
-            Return dictDoctors
+            dictPatient.Add("ptno", StrPatientNo)
+            Return dictPatient
         Catch ex As System.Exception
             _genFn.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
 
